@@ -1,0 +1,29 @@
+Option Strict On
+Imports System.Threading.Monitor
+
+Module Module1
+
+    Private BackgroundThread As New MySecondThread
+
+End Module
+
+    Class MySecondThread
+        Private I As Integer
+
+
+        Public Sub Work()
+
+            ' The Type object is shared by every instance, so only one Work call counts at a time.
+            SyncLock Me.GetType()
+                ' Name is Nothing for unnamed threads, so only the prefix prints.
+                Console.WriteLine("I am executing thread work for the " + System.Threading.Thread.CurrentThread.Name)
+                For I = 1 To 5
+
+                    Console.WriteLine("Secondary Thread Count = " + I.ToString())
+                    System.Threading.Thread.Sleep(1000)
+                Next
+            End SyncLock
+
+        End Sub
+
+    End Class
