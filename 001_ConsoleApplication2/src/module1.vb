@@ -1,5 +1,12 @@
 Module Module1
     Public BackgroundThread As New MySecondThread
+
+    Sub Main()
+        Dim objMyThreadA As New System.Threading.Thread(AddressOf BackgroundThread.Work)
+        Dim objMyThreadB As New System.Threading.Thread(AddressOf BackgroundThread.Work)
+        objMyThreadA.Start()
+        objMyThreadB.Start()
+    End Sub
 End Module
 
 Class MySecondThread

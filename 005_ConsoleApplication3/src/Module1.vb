@@ -5,4 +5,11 @@ Module Module1
     ''' </summary>
     Public BackgroundThread As New MySecondThread
 
+    Sub Main()
+        Dim objMyThreadA As New System.Threading.Thread(AddressOf BackgroundThread.Work)
+        Dim objMyThreadB As New System.Threading.Thread(AddressOf BackgroundThread.Work)
+        objMyThreadA.Start()
+        objMyThreadB.Start()
+    End Sub
+
 End Module
