@@ -4,14 +4,49 @@
 ''' </summary>
 Public Class PartTests
 
-    Private Shared Function RunPart(ByVal exe As String) As String()
+    ''' <summary>
+    ''' Runs a part with its input closed, pressing the OK of each MsgBox it shows; returns the lines
+    ''' it printed, and in boxes how many MsgBoxes it showed.
+    ''' </summary>
+    Private Shared Function RunPart(ByVal exe As String, Optional ByRef boxes As Integer = 0) As String()
         Dim info As New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exe))
         info.UseShellExecute = False
+        info.RedirectStandardInput = True
         info.RedirectStandardOutput = True
         Dim part As Process = Process.Start(info)
-        Dim output As String = part.StandardOutput.ReadToEnd()
-        Assert.True(part.WaitForExit(60000), exe & " did not end")
-        Return output.Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
+        part.StandardInput.Close()
+        Dim output As Task(Of String) = part.StandardOutput.ReadToEndAsync()
+        boxes = PressOk(Function() part.HasExited)
+        Assert.True(part.WaitForExit(1000), exe & " did not end")
+        Return output.Result.Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
+    End Function
+
+    ''' <summary>
+    ''' Presses the OK of every MsgBox on the display until done, or for at most 60 s; returns how many
+    ''' boxes it found.
+    ''' </summary>
+    Private Shared Function PressOk(ByVal done As Func(Of Boolean)) As Integer
+        Dim found As New HashSet(Of String)
+        Dim deadline As Date = Date.Now.AddSeconds(60)
+        Do Until done() OrElse Date.Now > deadline
+            For Each box As String In Xdotool("search --name ^OK$").Split({vbLf}, StringSplitOptions.RemoveEmptyEntries)
+                found.Add(box)
+                Xdotool("mousemove --window " & box & " 10 10 click 1")
+            Next
+            Threading.Thread.Sleep(200)
+        Loop
+        Return found.Count
+    End Function
+
+    Private Shared Function Xdotool(ByVal args As String) As String
+        Dim info As New ProcessStartInfo("xdotool", args)
+        info.UseShellExecute = False
+        info.RedirectStandardOutput = True
+        info.RedirectStandardError = True
+        Dim tool As Process = Process.Start(info)
+        Dim output As String = tool.StandardOutput.ReadToEnd()
+        tool.WaitForExit()
+        Return output
     End Function
 
     ''' <summary>
@@ -54,6 +89,33 @@ Public Class PartTests
     <Fact>
     Public Sub P005_ThreadsCountWholeBlocksUnderLockInVariable()
         AssertWholeBlocks(RunPart("ConsoleApplication3.exe"), "I am executing thread work", "I am executing thread work")
+    End Sub
+
+    <Fact>
+    Public Sub P004_EachNamedThreadCountsInTurnThenShowsMsgBox()
+        Dim boxes As Integer
+        AssertWholeBlocks(RunPart("ConsoleApplication7.exe", boxes),
+            "I am executing thread work for the First thread", "I am executing thread work for the Second thread")
+        Assert.Equal(2, boxes)
+    End Sub
+
+    <Fact>
+    Public Sub P006_WorkerCountsToTenPrimaryCountsAfterMsgBox()
+        Dim boxes As Integer
+        Dim lines As String() = RunPart("ConsoleApplication1.exe", boxes)
+        Assert.Equal(1, boxes)
+        Assert.Contains("Primary Thread", lines)
+        Assert.Contains("I am executing thread work", lines)
+        Assert.Equal(Enumerable.Range(1, 10).Select(Function(c) "Secondary Thread Count = " & c), lines.Where(Function(l) l.StartsWith("Secondary")))
+        Assert.Equal(Enumerable.Range(1, 250).Select(Function(c) "Primary Thread Count = " & c), lines.Where(Function(l) l.StartsWith("Primary Thread Count")))
+    End Sub
+
+    <Fact>
+    Public Sub P007_HandlesShowsMsgBoxForEachNamedThread()
+        Dim boxes As Integer
+        AssertWholeBlocks(RunPart("ConsoleApplication6.exe", boxes),
+            "I am executing thread work for the First thread", "I am executing thread work for the Second thread")
+        Assert.Equal(2, boxes)
     End Sub
 
 End Class
