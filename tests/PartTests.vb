@@ -118,4 +118,42 @@ Public Class PartTests
         Assert.Equal(2, boxes)
     End Sub
 
+    <Fact>
+    Public Sub P008_StartFillsEachBarAndShowsEachThreadName()
+        Dim form As New WindowsApplication1.Form1()
+        form.Show()
+        ' Joined after Form1_Load's own handler, so a name arrives once its MsgBox is pressed.
+        Dim names As New List(Of String)
+        For Each field As String In {"BackgroundThread1", "BackgroundThread2", "BackgroundThread3"}
+            Dim worker As WindowsApplication1.MyUIUpdateThread = CType(GetType(WindowsApplication1.Form1).GetField(field, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(form), WindowsApplication1.MyUIUpdateThread)
+            AddHandler worker.ThreadCompleted, Sub(name As String)
+                                                   SyncLock names
+                                                       names.Add(name)
+                                                   End SyncLock
+                                               End Sub
+        Next
+        form.Button1.PerformClick()
+        Dim boxes As Task(Of Integer) = Task.Run(Function() PressOk(Function() names.Count = 3))
+        Do Until boxes.IsCompleted
+            Application.DoEvents()
+            Threading.Thread.Sleep(50)
+        Loop
+        Assert.Equal(3, boxes.Result)
+        Assert.Equal({"First thread", "Second thread", "Third thread"}, names.OrderBy(Function(name) name))
+        Assert.Equal({100, 100, 100}, {form.ProgressBar1.Value, form.ProgressBar2.Value, form.ProgressBar3.Value})
+        form.Close()
+    End Sub
+
+    <Fact>
+    Public Sub P008_WorkerIdOfZeroShowsErrorKeepsZeroAndFillsNoBar()
+        Dim worker As WindowsApplication1.MyUIUpdateThread = Nothing
+        Dim made As Task = Task.Run(Sub() worker = New WindowsApplication1.MyUIUpdateThread(0))
+        Assert.Equal(1, PressOk(Function() made.IsCompleted))
+        Assert.Equal(0, worker.m_WorkerID)
+        Dim form As New WindowsApplication1.Form1()
+        GetType(WindowsApplication1.Form1).GetMethod("UpdateProgress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {worker.m_WorkerID, 50})
+        Assert.Equal({0, 0, 0}, {form.ProgressBar1.Value, form.ProgressBar2.Value, form.ProgressBar3.Value})
+        form.Dispose()
+    End Sub
+
 End Class

@@ -10,15 +10,15 @@ Public Class Form1
 
     End Sub
 
-    Dim BackgroundThread1 As MyUIUpdateThread
-    Dim BackgroundThread2 As MyUIUpdateThread
-    Dim BackgroundThread3 As MyUIUpdateThread
+    Dim BackgroundThread1 As New MyUIUpdateThread(1)
+    Dim BackgroundThread2 As New MyUIUpdateThread(2)
+    Dim BackgroundThread3 As New MyUIUpdateThread(3)
 
-    Dim ThreadA As System.Threading.Thread
-    Dim ThreadB As System.Threading.Thread
-    Dim ThreadC As System.Threading.Thread
+    Dim ThreadA As New System.Threading.Thread(AddressOf BackgroundThread1.Work)
+    Dim ThreadB As New System.Threading.Thread(AddressOf BackgroundThread2.Work)
+    Dim ThreadC As New System.Threading.Thread(AddressOf BackgroundThread3.Work)
 
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         '// Set up Thread names (for debugging purposes)
         ThreadA.Name = "First thread"
         ' A thread's Name can be set only once, so these assignments run once per Thread object.
