@@ -74,29 +74,24 @@ Public Class PartTests
         Assert.Equal(5, counts.Last())
     End Sub
 
-    <Fact>
-    Public Sub P002_NamedThreadsCountWholeBlocksUnderSyncLock()
-        AssertWholeBlocks(RunPart("ConsoleApplication4.exe"),
+    ''' <summary>
+    ''' 002 and 003 under SyncLock; 004 and 007 then show one MsgBox for each thread that completes.
+    ''' </summary>
+    <Theory>
+    <InlineData("ConsoleApplication4.exe", 0)>
+    <InlineData("ConsoleApplication8.exe", 0)>
+    <InlineData("ConsoleApplication7.exe", 2)>
+    <InlineData("ConsoleApplication6.exe", 2)>
+    Public Sub P002_003_004_007_NamedThreadsCountWholeBlocks(ByVal exe As String, ByVal msgBoxes As Integer)
+        Dim boxes As Integer
+        AssertWholeBlocks(RunPart(exe, boxes),
             "I am executing thread work for the First thread", "I am executing thread work for the Second thread")
-    End Sub
-
-    <Fact>
-    Public Sub P003_NamedThreadsCountWholeBlocksOnInstanceCounter()
-        AssertWholeBlocks(RunPart("ConsoleApplication8.exe"),
-            "I am executing thread work for the First thread", "I am executing thread work for the Second thread")
+        Assert.Equal(msgBoxes, boxes)
     End Sub
 
     <Fact>
     Public Sub P005_ThreadsCountWholeBlocksUnderLockInVariable()
         AssertWholeBlocks(RunPart("ConsoleApplication3.exe"), "I am executing thread work", "I am executing thread work")
-    End Sub
-
-    <Fact>
-    Public Sub P004_EachNamedThreadCountsInTurnThenShowsMsgBox()
-        Dim boxes As Integer
-        AssertWholeBlocks(RunPart("ConsoleApplication7.exe", boxes),
-            "I am executing thread work for the First thread", "I am executing thread work for the Second thread")
-        Assert.Equal(2, boxes)
     End Sub
 
     <Fact>
@@ -108,14 +103,6 @@ Public Class PartTests
         Assert.Contains("I am executing thread work", lines)
         Assert.Equal(Enumerable.Range(1, 10).Select(Function(c) "Secondary Thread Count = " & c), lines.Where(Function(l) l.StartsWith("Secondary")))
         Assert.Equal(Enumerable.Range(1, 250).Select(Function(c) "Primary Thread Count = " & c), lines.Where(Function(l) l.StartsWith("Primary Thread Count")))
-    End Sub
-
-    <Fact>
-    Public Sub P007_HandlesShowsMsgBoxForEachNamedThread()
-        Dim boxes As Integer
-        AssertWholeBlocks(RunPart("ConsoleApplication6.exe", boxes),
-            "I am executing thread work for the First thread", "I am executing thread work for the Second thread")
-        Assert.Equal(2, boxes)
     End Sub
 
     <Fact>
