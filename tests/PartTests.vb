@@ -1,5 +1,6 @@
 ''' <summary>
-''' Runs each part's built .exe under mono, as its users start it, and reads what it prints.
+''' Runs each console part's built .exe under mono, as its users start it, and reads what it prints;
+''' 008's Form1 runs in this process.
 ''' One class, so that the parts run one at a time.
 ''' </summary>
 Public Class PartTests
