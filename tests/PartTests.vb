@@ -110,6 +110,14 @@ Public Class PartTests
     Public Sub P008_StartFillsEachBarAndShowsEachThreadName()
         Dim form As New WindowsApplication1.Form1()
         form.Show()
+        ' A step raised on a worker's own thread reaches its bar through the UI thread.
+        Control.CheckForIllegalCrossThreadCalls = True
+        Dim stepped As Task = Task.Run(Sub() GetType(WindowsApplication1.Form1).GetMethod("UpdateProgress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(form, {1, 1}))
+        Do Until stepped.IsCompleted
+            Application.DoEvents()
+        Loop
+        Control.CheckForIllegalCrossThreadCalls = False
+        stepped.Wait()
         ' Joined after Form1_Load's own handler, so a name arrives once its MsgBox is pressed.
         Dim names As New List(Of String)
         For Each field As String In {"BackgroundThread1", "BackgroundThread2", "BackgroundThread3"}
@@ -121,10 +129,11 @@ Public Class PartTests
                                                End Sub
         Next
         form.Button1.PerformClick()
+        ' Pressed again while the workers run: no thread is started twice.
+        form.Button1.PerformClick()
         Dim boxes As Task(Of Integer) = Task.Run(Function() PressOk(Function() names.Count = 3))
         Do Until boxes.IsCompleted
             Application.DoEvents()
-            Threading.Thread.Sleep(50)
         Loop
         Assert.Equal(3, boxes.Result)
         Assert.Equal({"First thread", "Second thread", "Third thread"}, names.OrderBy(Function(name) name))

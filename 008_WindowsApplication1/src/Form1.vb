@@ -52,6 +52,12 @@ Public Class Form1
         '// If you have many progress bars, just use some sort of ID
         '// to match the worker thread to a UI element
 
+        '// Workers raise this on their own threads: hand it on to the UI thread
+        If Me.InvokeRequired Then
+            Me.Invoke(New Action(Of Integer, Integer)(AddressOf UpdateProgress), ID, Progress)
+            Return
+        End If
+
         '// Tell the progress bar that it should update
         Select Case ID
             ' Only IDs 1 to 3 reach a bar; any other ID is ignored.
@@ -65,8 +71,8 @@ Public Class Form1
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button1.Click
-        ' A Thread object can be started only once, so calling Start again on the same object
-        ' throws ThreadStateException.
+        ' A Thread object can be started only once, so the button is disabled once pressed.
+        Button1.Enabled = False
         ThreadA.Start()
         ' Each Sleep blocks the UI thread for 100 ms, so the three workers start about 100 ms
         ' apart and the click takes about 200 ms to return.
