@@ -9,7 +9,7 @@ Public Class PartTests
     ''' Runs a part with its input closed, pressing the OK of each MsgBox it shows; returns the lines
     ''' it printed, and in boxes how many MsgBoxes it showed.
     ''' </summary>
-    Private Shared Function RunPart(ByVal exe As String, Optional ByRef boxes As Integer = 0) As String()
+    Private Shared Function RunPart(ByVal exe As String, Optional ByRef boxes As Integer = 0, Optional ByVal tries As Integer = 2) As String()
         Dim info As New ProcessStartInfo("mono", Path.Combine(AppDomain.CurrentDomain.BaseDirectory, exe))
         info.UseShellExecute = False
         info.RedirectStandardInput = True
@@ -18,7 +18,13 @@ Public Class PartTests
         part.StandardInput.Close()
         Dim output As Task(Of String) = part.StandardOutput.ReadToEndAsync()
         boxes = PressOk(Function() part.HasExited)
-        Assert.True(part.WaitForExit(1000), exe & " did not end")
+        If Not part.WaitForExit(1000) Then
+            ' Mono's modal loop can leave two MsgBoxes that come up at one moment each disabled by the
+            ' other, so that no press closes them: such a run is ended and made once more.
+            part.Kill()
+            Assert.True(tries > 1, exe & " did not end")
+            Return RunPart(exe, boxes, tries - 1)
+        End If
         Return output.Result.Split({vbLf, vbCr}, StringSplitOptions.RemoveEmptyEntries)
     End Function
 
