@@ -135,7 +135,7 @@ Friend Class MyUIUpdateThread
         '// Make the thread sleep a bit for Progress demo 
         '// purposes.
         '//---------------------------------------
-        Dim iSleepInterval As Integer = CInt(CSng(Rnd() * 250))
+        Dim iSleepInterval As Integer = CInt(Rnd() * 250)
         System.Diagnostics.Debug.WriteLine("I am executing thread work for the " & System.Threading.Thread.CurrentThread.Name)
 
         '// Count in loop 100-times
