@@ -82,7 +82,7 @@ Public Class Form1
         ThreadC.Start()
     End Sub
 
-    '// Coded as type <<System.Forms.Form>> for
+    '// Coded as type <<System.Windows.Forms.Form>> for
     '// easy integration into a WinForm solution.
 
     '// Hence, this entire class could also be easily 
